@@ -75,7 +75,7 @@ Public Class DelIndiFam
         Dim sDir As String = "", sDirTmp As String = "", sVersion As String = ""
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
         ' This cuts the executable's name off, leaving its directory.
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf(Path.DirectorySeparatorChar))
         ' - for preset ini and lng in the download zip file -
         Dim sCmdArg() As String = Base.GetCommandLineArgs
         For ii As Integer = 0 To sCmdArg.Length - 1
@@ -175,10 +175,11 @@ Public Class DelIndiFam
     End Sub
 
     Private Sub GedFileInit()
-        ' Both result names are derived from the lower-cased input path. "C:\Data\Tree.GED" gives
-        ' "c:\data\tree_dif.ged" and "c:\data\tree_dif.log".
-        sGedFiNaN = sGedFiNaO.ToLower.Replace(".ged", "_dif.ged")
-        sFiLog = sGedFiNaO.ToLower.Replace(".ged", "_dif.log")
+        ' Both result names keep the input's folder and lower-case its file name. "C:\Data\Tree.GED"
+        ' gives "C:\Data\tree_dif.ged" and "C:\Data\tree_dif.log".
+        Dim iFiNa As Integer = sGedFiNaO.Length - Path.GetFileName(sGedFiNaO).Length
+        sGedFiNaN = sGedFiNaO.Substring(0, iFiNa) & sGedFiNaO.Substring(iFiNa).ToLower.Replace(".ged", "_dif.ged")
+        sFiLog = sGedFiNaO.Substring(0, iFiNa) & sGedFiNaO.Substring(iFiNa).ToLower.Replace(".ged", "_dif.log")
         lblGedFileNew.Text = sGedFiNaN
         cmdStart.Enabled = True
     End Sub
@@ -761,6 +762,137 @@ Public Class DelIndiFam
         WriteTss(lMs(21) & iCntGedO.ToString("#,##0"))
         Application.DoEvents()
         oFiR.Close()
+    End Sub
+
+    ''' <summary>
+    ''' INDI record in aBuff, date-range mode: deleted when the BIRT or DEAT date lies outside its
+    ''' range, or, with boDelD_B, when the DEAT year is below the BIRT year. A missing date never
+    ''' deletes.
+    ''' </summary>
+    Private Sub PrepIndiData()
+        ReadIndiRec()
+        Dim sB As String = sDaI(1, iRecI), sD As String = sDaI(2, iRecI)
+        EndRec(IsOutOfRange(sB, 0) OrElse IsOutOfRange(sD, 1) OrElse
+               (boDelD_B AndAlso sB <> sDat0 AndAlso sD <> sDat0 AndAlso sD.Substring(0, 4) < sB.Substring(0, 4)), boDaIDel, iRecI)
+    End Sub
+
+    ''' <summary>
+    ''' INDI record in aBuff, BC mode: deleted when a BIRT, CHR, DEAT or BURI date has B.C. or BC.
+    ''' </summary>
+    Private Sub PrepIndiDataBC()
+        ReadIndiRec()
+        EndRec(IsBC(sDaI(1, iRecI)) OrElse IsBC(sDaI(2, iRecI)) OrElse IsBC(sDaI(3, iRecI)) OrElse IsBC(sDaI(4, iRecI)), boDaIDel, iRecI)
+    End Sub
+
+    Private Sub PrepFamData()
+        ReadFamRec()
+        EndRec(IsOutOfRange(sDaF(1, iRecF), 2), boDaFDel, iRecF)
+    End Sub
+
+    Private Sub PrepFamDataBC()
+        ReadFamRec()
+        EndRec(IsBC(sDaF(1, iRecF)), boDaFDel, iRecF)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the INDI record in aBuff into row iRecI of sDaI: id, first name, the FAMC and FAMS ids
+    ''' joined by "¤", and the first dates of BIRT, DEAT, BURI and CHR. Where BIRT has no date the CHR
+    ''' date stands in, where DEAT has none the BURI date. sDaI(8) is left empty for PrepEliPart.
+    ''' </summary>
+    Private Sub ReadIndiRec()
+        Dim sTag As String = "", sMrk As String = "", sDat As String
+        aIndiId.Add(xRef)
+        For k As Integer = 0 To bsDaI
+            sDaI(k, iRecI) = IIf(k >= 1 AndAlso k <= 4, sDat0, "")
+        Next
+        sDaI(0, iRecI) = xRef
+        iB = 1
+        While iB < iBuff
+            Base.SplitTagMerkmal(sTag, sMrk, aBuff(iB).ToString, True)
+            Select Case sTag
+                Case "1 NAME"
+                    If sDaI(5, iRecI) = "" Then sDaI(5, iRecI) = sMrk
+                Case "1 FAMC"
+                    sDaI(6, iRecI) = AddId(sDaI(6, iRecI), Base.GetIdNo(aBuff(iB).ToString))
+                Case "1 FAMS"
+                    sDaI(7, iRecI) = AddId(sDaI(7, iRecI), Base.GetIdNo(aBuff(iB).ToString))
+                Case "1 BIRT", "1 DEAT", "1 BURI", "1 CHR"
+                    Dim k As Integer = Array.IndexOf({"", "1 BIRT", "1 DEAT", "1 BURI", "1 CHR"}, sTag)
+                    sDat = GetDateX(sTag)
+                    If sDaI(k, iRecI) = sDat0 Then sDaI(k, iRecI) = sDat
+            End Select
+            iB += 1
+        End While
+        If sDaI(1, iRecI) = sDat0 Then sDaI(1, iRecI) = sDaI(4, iRecI)
+        If sDaI(2, iRecI) = sDat0 Then sDaI(2, iRecI) = sDaI(3, iRecI)
+        If sDaI(9, iRecI) = "" Then sDaI(9, iRecI) = sDaI(8, iRecI)
+        sDaI(8, iRecI) = ""
+    End Sub
+
+    ''' <summary>
+    ''' Reads the FAM record in aBuff into row iRecF of sDaF: id, the first HUSB and WIFE, all HUSB,
+    ''' WIFE and CHIL ids joined by "¤" with their number in iDaF(1), and the first MARR date.
+    ''' </summary>
+    Private Sub ReadFamRec()
+        Dim sTag As String = "", sMrk As String = "", sDat As String, sId As String
+        aFamId.Add(xRef)
+        For k As Integer = 0 To bsDaF
+            sDaF(k, iRecF) = ""
+        Next
+        sDaF(0, iRecF) = xRef
+        sDaF(1, iRecF) = sDat0
+        iB = 1
+        While iB < iBuff
+            Base.SplitTagMerkmal(sTag, sMrk, aBuff(iB).ToString, True)
+            Select Case sTag
+                Case "1 HUSB", "1 WIFE", "1 CHIL"
+                    sId = Base.GetIdNo(aBuff(iB).ToString)
+                    sDaF(2, iRecF) = AddId(sDaF(2, iRecF), sId)
+                    iDaF(1, iRecF) += 1
+                    If sTag = "1 HUSB" AndAlso sDaF(4, iRecF) = "" Then sDaF(4, iRecF) = sId
+                    If sTag = "1 WIFE" AndAlso sDaF(5, iRecF) = "" Then sDaF(5, iRecF) = sId
+                Case "1 MARR"
+                    sDat = GetDateX(sTag)
+                    If sDaF(1, iRecF) = sDat0 Then sDaF(1, iRecF) = sDat
+            End Select
+            iB += 1
+        End While
+    End Sub
+
+    Private Function AddId(ByVal sIds As String, ByVal sId As String) As String
+        Return IIf(sIds = "", "", sIds & "¤") & sId
+    End Function
+
+    ''' <summary>
+    ''' The event's date at line iB: the sortable form through GetDate, or in BC mode the DATE text
+    ''' through GetDateBC. Both move iB over the event's sub-lines.
+    ''' </summary>
+    Private Function GetDateX(ByVal sLvl As String) As String
+        If boBereich Then Return GetDate(sLvl, iB)
+        Return GetDateBC(sLvl, iB)
+    End Function
+
+    ''' <summary>
+    ''' A date outside range k of sDate while that range is checked. The YYYY.MM.DD forms compare as
+    ''' text, both bounds inside the range; sDat0 is never outside.
+    ''' </summary>
+    Private Function IsOutOfRange(ByVal sDat As String, ByVal k As Integer) As Boolean
+        Return boDate(k) AndAlso sDat <> sDat0 AndAlso (sDat < sDate(k, 0) OrElse sDat > sDate(k, 1))
+    End Function
+
+    Private Function IsBC(ByVal sDat As String) As Boolean
+        Return sDat.Contains("B.C.") OrElse sDat.Contains("BC")
+    End Function
+
+    ''' <summary>
+    ''' Ends the reading of a record: a deleted one is marked in boDaDel and its id goes to aIdDel.
+    ''' </summary>
+    Private Sub EndRec(ByVal boDel As Boolean, ByVal boDaDel() As Boolean, ByRef iRec As Int32)
+        If boDel Then
+            boDaDel(iRec) = True
+            aIdDel.Add(xRef)
+        End If
+        iRec += 1
     End Sub
 
     Private Function GetDate(ByVal sLvl As String, ByRef iB As Int32) As String
