@@ -21,7 +21,7 @@ Friend Class Behind
     Sub New(sDir As String)
         Dir = sDir
         Dim Base As OFB_Base.OFB_Base = Global.DelIndiFam.DelIndiFam.Base
-        Dim sAppDir As String = Path.GetDirectoryName(GetType(Global.DelIndiFam.DelIndiFam).Assembly.Location)
+        Dim sAppDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         Dim sIniDir As String = "", sLngDir As String = "", boIniUsrDir As Boolean, sGedLng() As String = Fld("sGedLng")
         Dim sGedTxtEdit As String = "", sLogTxtEdit As String = "", sBaseDir As String = Fld("sBaseDir")
         Base.DefineDirs_Lng(sAppDir, Path.Combine(sDir, "GedcomSerPro"), "", "", sIniDir, sLngDir, boIniUsrDir, sGedLng, "g"c)
