@@ -802,10 +802,11 @@ Public Class DelIndiFam
     Private Sub ReadIndiRec()
         Dim sTag As String = "", sMrk As String = "", sDat As String
         aIndiId.Add(xRef)
-        For k As Integer = 0 To bsDaI
-            sDaI(k, iRecI) = IIf(k >= 1 AndAlso k <= 4, sDat0, "")
-        Next
         sDaI(0, iRecI) = xRef
+        For k As Integer = 1 To 4
+            sDaI(k, iRecI) = sDat0
+        Next
+        sDaI(5, iRecI) = ""
         iB = 1
         While iB < iBuff
             Base.SplitTagMerkmal(sTag, sMrk, aBuff(iB).ToString, True)
@@ -836,9 +837,6 @@ Public Class DelIndiFam
     Private Sub ReadFamRec()
         Dim sTag As String = "", sMrk As String = "", sDat As String, sId As String
         aFamId.Add(xRef)
-        For k As Integer = 0 To bsDaF
-            sDaF(k, iRecF) = ""
-        Next
         sDaF(0, iRecF) = xRef
         sDaF(1, iRecF) = sDat0
         iB = 1
