@@ -637,7 +637,7 @@ Public Class DelIndiFam
             ReDim sDaI(bsDaI, iAnzI - 1), sDaF(bsDaF, iAnzF - 1), boDaIDel(iAnzI - 1), boDaFDel(iAnzF - 1), iDaF(1, iAnzF - 1)
             oFiLog.WriteLine(Base.InsDat(lMs(13), iAnzI.ToString, iAnzF.ToString(), "", ""))
             oFiR = Base.FileOpen4Read(sGedFiNaO, boGedUtf8)
-            iCntGedO = 0    ' Read line 1
+            iCntGedO = 1    ' Read line 1
             aBuff.Clear()
             ' The first line goes into the buffer unprocessed. cRtyp is still "H" from
             ' ReadGedBase, so the header is never handled as INDI or FAM.
@@ -961,7 +961,7 @@ Public Class DelIndiFam
         Dim idx As Int32
         oFiLog.WriteLine(vbCrLf & Now & lMs(34))
         oFiR = Base.FileOpen4Read(sGedFiNaO, boGedUtf8)
-        iCntGedO = 0    ' Read line 1
+        iCntGedO = 1    ' Read line 1
         iCntGedN = 0
         iRecI = 0 : iRecF = 0
         aBuff.Clear()

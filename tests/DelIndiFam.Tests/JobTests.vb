@@ -85,7 +85,7 @@ Public Class JobTests
     <Fact>
     Public Sub BadInputStopsTheRunAndFaultyDatesAreLogged()
         For Each c In {(New String() {}, "keine Daten in ged-Datei gefunden"), ({"1 HEAD"}, Chr(34) & "0 HEAD" & Chr(34) & " Zeile fehlt"),
-                       ({"0 HEAD", "0 @I1@ INDI", "1 name x"}, "Zeile Nr. 2: " & Chr(34) & "1 name x" & Chr(34) & " -> Ziffer + Tag fehlerhaft")}
+                       ({"0 HEAD", "0 @I1@ INDI", "1 name x"}, "Zeile Nr. 3: " & Chr(34) & "1 name x" & Chr(34) & " -> Ziffer + Tag fehlerhaft")}
             Using b As Behind = Behind.WithGed("Bad.ged", c.Item1)
                 b.StartRange()
                 Assert.Contains(c.Item2, b.Status)
@@ -95,7 +95,7 @@ Public Class JobTests
         Next
         Using b As Behind = Behind.WithGed("Tree.ged", Tree.Select(Function(s) s.Replace("12 MAR 1850", "12.03.1850")))
             b.StartRange()
-            Assert.Contains("@I1@ -> 1 BIRT -> 2 DATE 12.03.1850 => Sort: 1850.03.12  [John /Smith/]", b.Log)
+            Assert.Contains(vbLf & "7: @I1@ -> 1 BIRT -> 2 DATE 12.03.1850 => Sort: 1850.03.12  [John /Smith/]", b.Log)
             Assert.Contains("0 @I1@ INDI", b.Result)
         End Using
     End Sub
