@@ -393,8 +393,8 @@ Public Class DelIndiFam
 
     Private Sub SetDateColor(ByRef txtBox As TextBox)
         ' The pattern checks the shape only: "2020.13.45" passes. An empty box counts as valid
-        ' here, but SetTextBoxColor rejects it while its checkbox is on.
-        If txtBox.Text Like "####.##.##" OrElse (txtBox.Text.Length = 0) Then
+        ' only while its checkbox is off, as in SetTextBoxColor.
+        If txtBox.Text Like "####.##.##" OrElse (txtBox.Text.Length = 0 AndAlso Not txtBox.Enabled) Then
             txtBox.BackColor = SystemColors.Window
         Else
             txtBox.BackColor = Color.Pink
@@ -744,7 +744,7 @@ Public Class DelIndiFam
             sTxt = sTxt.TrimStart()     ' Fehlerkorrektur eines KK-Programm: Zeilen fangen mit Leerzeichen an!
             iCntGedO += 1
             If iCntGedO Mod iStep = 0 Then
-                WriteTss(lMs(21) & iCntGedT.ToString("#,##0") & " (=> " & iCntGedO.ToString("#,##0") & ")") ' 100 lines read
+                WriteTss(lMs(21) & iCntGedO.ToString("#,##0") & " (=> " & iCntGedT.ToString("#,##0") & ")") ' 100 lines read
                 Application.DoEvents()
             End If
             If sTxt.StartsWith("0") Then

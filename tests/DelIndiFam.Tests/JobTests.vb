@@ -107,6 +107,10 @@ Public Class JobTests
             Assert.Contains("Fehler in Definitionen", b.Status)
             b.StartRange("1800-1999.12.31")
             Assert.Contains("Fehler in Definitionen", b.Status)
+            b.Frm.txtDateBl.Text = "1800.01.01"
+            b.Frm.txtDateBh.Text = ""       ' a bound cleared while its box is ticked
+            b.Click("CmdStart_Click")
+            Assert.Contains("Fehler in Definitionen", b.Status)
             Assert.False(File.Exists(b.Frm.lblGedFileNew.Text))
             Assert.False(File.Exists(b.Fld("sFiLog")))
         End Using
