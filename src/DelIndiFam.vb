@@ -218,7 +218,7 @@ Public Class DelIndiFam
         ' The field order must match TransIniData: 0 header, 1 ged path, 2-7 the six date bounds,
         ' 8 the BIRT/DEAT/MARR flags, 9 seven option characters, 10 range mode. Combo indices are
         ' written as one digit each.
-        oFiIni.WriteLine(lMs(2) & "2.0.1" & "¤" & sGedFiNaO & "¤" &
+        oFiIni.WriteLine(lMs(2) & PgmVers & "¤" & sGedFiNaO & "¤" &
                          txtDateBl.Text & "¤" & txtDateBh.Text & "¤" & txtDateDl.Text & "¤" & txtDateDh.Text & "¤" &
                          txtDateMl.Text & "¤" & txtDateMh.Text & "¤" & IIf(chkBirt.Checked, "1", "0") & IIf(chkDeat.Checked, "1", "0") & IIf(chkMarr.Checked, "1", "0") & "¤" &
                          IIf(chkListDelRec.Checked, "1", "0") & IIf(chkListNoDateRec.Checked, "1", "0") & IIf(chkDelFam2.Checked, "1", "0") & IIf(chkAddEliPart.Checked, "1", "0") & cmbNameEliPart.SelectedIndex & cmbDateEliPart.SelectedIndex & IIf(chkDelD_B.Checked, "1", "0") & "¤" &
@@ -1021,9 +1021,9 @@ Public Class DelIndiFam
                             ' or appended when the title has none.
                             idx = ((Me.Text).IndexOf("  - "))
                             If idx > -1 Then
-                                Base.HeaderAddInfoS(sArr, aBuff.Count, Base.InsDat(lMs(23), Me.Text.Insert(idx, " V 2.0.1"), "", "", ""), Base.InsDat(lMs(24), txtGedDatei.Text, "", "", "") & File.GetLastWriteTime(sGedFiNaO))
+                                Base.HeaderAddInfoS(sArr, aBuff.Count, Base.InsDat(lMs(23), Me.Text.Insert(idx, " V " & PgmVers), "", "", ""), Base.InsDat(lMs(24), txtGedDatei.Text, "", "", "") & File.GetLastWriteTime(sGedFiNaO))
                             Else
-                                Base.HeaderAddInfoS(sArr, aBuff.Count, Base.InsDat(lMs(23), Me.Text & "  - V 2.0.1", "", "", ""), Base.InsDat(lMs(24), txtGedDatei.Text, "", "", "") & File.GetLastWriteTime(sGedFiNaO))
+                                Base.HeaderAddInfoS(sArr, aBuff.Count, Base.InsDat(lMs(23), Me.Text & "  - V " & PgmVers, "", "", ""), Base.InsDat(lMs(24), txtGedDatei.Text, "", "", "") & File.GetLastWriteTime(sGedFiNaO))
                             End If
                             aBuff = Base.ConvSA2AL(sArr)
                             ' --- all buffer lines to new gedfile
