@@ -363,7 +363,7 @@ Public Class DelIndiFam
     ''' Only backspace (8), "." (46) and the digits pass. Pasted text bypasses KeyPress, so
     ''' SetDateColor still checks the format.
     ''' </summary>
-    Private Sub TxtDate_TextChanged(sender As Object, e As KeyPressEventArgs) Handles txtDateBl.KeyPress, txtDateBh.KeyPress, txtDateDl.KeyPress, txtDateDh.KeyPress, txtDateMl.KeyPress, txtDateMh.KeyPress
+    Private Sub TxtDate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtDateBl.KeyPress, txtDateBh.KeyPress, txtDateDl.KeyPress, txtDateDh.KeyPress, txtDateMl.KeyPress, txtDateMh.KeyPress
         Select Case Asc(e.KeyChar)
             Case 8, 46
             Case 48 To 57
@@ -502,7 +502,7 @@ Public Class DelIndiFam
     ''' matching line is added to aDelPart for the log.
     ''' </summary>
     Private Sub PrepEliPart()
-        Dim sPart() As String, sName As String, sFoo As String
+        Dim sPart() As String, sName As String, sPartId As String
         Dim idx As Integer, idxP As Integer, idxI As Integer, idxN As Integer
         For idx = 0 To iAnzI - 1
             If sDaI(6, idx) <> "" AndAlso sDaI(7, idx) <> "" Then   ' FAMC + FAMS
@@ -511,17 +511,17 @@ Public Class DelIndiFam
                 For idxP = 0 To sPart.Length - 1
                     idxI = aFamId.IndexOf(sPart(idxP))
                     If idxI > -1 Then
-                        sFoo = ""
+                        sPartId = ""
                         ' The partner is the HUSB when that is not this person, otherwise the
                         ' WIFE. Empty slots are ignored.
                         If sDaF(4, idxI) <> sDaI(0, idx) AndAlso sDaF(4, idxI) <> "" Then
-                            sFoo = sDaF(4, idxI)
+                            sPartId = sDaF(4, idxI)
                         ElseIf sDaF(5, idxI) <> sDaI(0, idx) AndAlso sDaF(5, idxI) <> "" Then
-                            sFoo = sDaF(5, idxI)
+                            sPartId = sDaF(5, idxI)
                         End If
-                        If sFoo <> "" Then              ' found FAMS Partner
-                            If aIdDel.BinarySearch(sFoo) > -1 OrElse aIdDel.BinarySearch(sPart(idxP)) > -1 Then
-                                idxN = aIndiId.IndexOf(sFoo)      ' Partner is deleted and partnerFAM
+                        If sPartId <> "" Then              ' found FAMS Partner
+                            If aIdDel.BinarySearch(sPartId) > -1 OrElse aIdDel.BinarySearch(sPart(idxP)) > -1 Then
+                                idxN = aIndiId.IndexOf(sPartId)      ' Partner is deleted and partnerFAM
                                 If idxN > -1 Then
                                     Dim sDat1 As String = PrepDate(sDaI(9, idxN), sDaI(1, idxN))
                                     ' Each entry starts with ", ". The first two characters are
@@ -558,13 +558,13 @@ Public Class DelIndiFam
         ElseIf sDateF = sDat0 Then
             PrepDate = ""
         Else
-            Dim sFoo() As String = sDateF.Split(".")
-            If sFoo(2) <> "00" Then
-                PrepDate = sFoo(2) & "." & sFoo(1) & "." & sFoo(0)
-            ElseIf sFoo(1) <> "00" Then
-                PrepDate = sFoo(1) & "." & sFoo(0)
+            Dim sArrD() As String = sDateF.Split(".")
+            If sArrD(2) <> "00" Then
+                PrepDate = sArrD(2) & "." & sArrD(1) & "." & sArrD(0)
+            ElseIf sArrD(1) <> "00" Then
+                PrepDate = sArrD(1) & "." & sArrD(0)
             Else
-                PrepDate = sFoo(0)
+                PrepDate = sArrD(0)
             End If
         End If
     End Function
@@ -1128,11 +1128,11 @@ Public Class DelIndiFam
     End Sub
 
     Private Sub ListRecs()
-        Dim idx As Integer, idN As Integer, sArrC As Integer, imax As Integer
+        Dim idx As Integer, idN As Integer, iWidth As Integer, imax As Integer
         ' The index column width comes from the larger deletion count. 1234 deletions give a width
         ' of 4.
         imax = Math.Max(iDelI, iDelF)
-        sArrC = imax.ToString.Length
+        iWidth = imax.ToString.Length
         If chkListDelRec.Checked Then
             oFiLog.WriteLine(vbCrLf & lMs(28))
             idN = 0
@@ -1140,7 +1140,7 @@ Public Class DelIndiFam
                 If boDaIDel(idx) Then
                     idN += 1
                     If idN = 1 Then oFiLog.WriteLine(lMs(29) & IIf(boDate(0), "    BIRT", "") & IIf(boDate(1), "    DEAT", "") & "    NAME" & vbCrLf & "-".PadRight(50, "-"c))
-                    oFiLog.WriteLine(idN.ToString.PadLeft(sArrC) & ": " & sDaI(0, idx) & IIf(boDate(0), "  " & sDaI(1, idx), "") & IIf(boDate(1), "  " & sDaI(2, idx), "") & "  " & sDaI(5, idx))
+                    oFiLog.WriteLine(idN.ToString.PadLeft(iWidth) & ": " & sDaI(0, idx) & IIf(boDate(0), "  " & sDaI(1, idx), "") & IIf(boDate(1), "  " & sDaI(2, idx), "") & "  " & sDaI(5, idx))
                 End If
             Next
             idN = 0
@@ -1149,7 +1149,7 @@ Public Class DelIndiFam
                     idN += 1
                     If idN = 1 Then oFiLog.WriteLine(vbCrLf & lMs(29) & IIf(boDate(2), "    MARR", "") & vbCrLf & "-".PadRight(50, "-"c))
                     ' "<2P" marks families that were removed because too few members remained.
-                    oFiLog.WriteLine(idN.ToString.PadLeft(sArrC) & ": " & sDaF(0, idx) & IIf(boDate(2), "  " & sDaF(1, idx), "") & IIf((iDaF(1, idx) < 2), "   <2P", ""))
+                    oFiLog.WriteLine(idN.ToString.PadLeft(iWidth) & ": " & sDaF(0, idx) & IIf(boDate(2), "  " & sDaF(1, idx), "") & IIf((iDaF(1, idx) < 2), "   <2P", ""))
                 End If
             Next
             ' --- delete Families <2 persons
@@ -1182,13 +1182,13 @@ Public Class DelIndiFam
                         If sDaI(1, idx) = sDat0 AndAlso sDaI(2, idx) = sDat0 Then
                             idN += 1
                             If idN = 1 Then oFiLog.WriteLine(lMs(43) & "  BIRT + DEAT     NAME" & vbCrLf & "-".PadRight(50, "-"c))
-                            oFiLog.WriteLine(idN.ToString.PadLeft(sArrC) & ": " & sDaI(0, idx) & "  " & sDaI(5, idx))
+                            oFiLog.WriteLine(idN.ToString.PadLeft(iWidth) & ": " & sDaI(0, idx) & "  " & sDaI(5, idx))
                         End If
                     Else
                         If (boDate(0) AndAlso sDaI(1, idx) = sDat0) OrElse (boDate(1) AndAlso sDaI(2, idx) = sDat0) Then
                             idN += 1
                             If idN = 1 Then oFiLog.WriteLine(lMs(43) & IIf(boDate(0), "  BIRT", "") & IIf(boDate(1), "  DEAT", "") & "    NAME" & vbCrLf & "-".PadRight(50, "-"c))
-                            oFiLog.WriteLine(idN.ToString.PadLeft(sArrC) & ": " & sDaI(0, idx) & "  " & sDaI(5, idx))
+                            oFiLog.WriteLine(idN.ToString.PadLeft(iWidth) & ": " & sDaI(0, idx) & "  " & sDaI(5, idx))
                         End If
                     End If
                 Next
@@ -1221,7 +1221,7 @@ Public Class DelIndiFam
         If boAddEliPart AndAlso aDelPart.Count > 0 Then
             oFiLog.WriteLine(vbCrLf & lMs(36) & vbCrLf & "-".PadRight(105, "-"c))
             For idx = 0 To aDelPart.Count - 1
-                oFiLog.WriteLine((idx + 1).ToString.PadLeft(sArrC) & ": " & aDelPart(idx))
+                oFiLog.WriteLine((idx + 1).ToString.PadLeft(iWidth) & ": " & aDelPart(idx))
             Next
         End If
     End Sub
