@@ -486,7 +486,7 @@ Public Class DelIndiFam
         aIdDel.Clear()
         aDelFam2.Clear()
         aDelPart.Clear()
-        boBereich = rdbBereich.Checked()
+        boBereich = rdbBereich.Checked
         ' Partner notes and the DEAT < BIRT rule exist only in date-range mode.
         boAddEliPart = boBereich AndAlso chkAddEliPart.Checked
         boDelD_B = boBereich AndAlso chkDelD_B.Checked
@@ -592,7 +592,7 @@ Public Class DelIndiFam
         For idx As Integer = 0 To iAnzF - 1
             ' Families already marked for deletion are skipped, so their count is never lowered a
             ' second time.
-            If Not (boDaFDel(idx)) Then
+            If Not boDaFDel(idx) Then
                 Dim sArrF() As String = sDaF(2, idx).Split("¤"c)    ' Id.s of HUSB WIFE CHIL
                 For idxF As Integer = 0 To sArrF.Length - 1
                     ' iDaF(1, idx) holds the family's member count from the first pass. Each
@@ -645,7 +645,7 @@ Public Class DelIndiFam
             sFrst = sTxt
             aBuff.Add(sTxt)
             sTxt = oFiR.ReadLine()
-            While Not (sTxt Is Nothing)
+            While sTxt IsNot Nothing
                 sTxt = sTxt.TrimStart
                 iCntGedO += 1
                 If iCntGedO Mod iStep = 0 Then
@@ -924,7 +924,7 @@ Public Class DelIndiFam
                 ' The line number counts back from the current line by the buffer lines after iB.
                 ' For example, iCntGedO 105, iBuff 5 and iB 3 give 103. A trailing " ##" marks a
                 ' date that was replaced by sDat0.
-                If Not (boSort) Then WriteLogD(iCntGedO - (iBuff - iB), sLvl, aBuff(iB).ToString & " => Sort: " & sDate & IIf(sDate = sDat0, " ##", ""))
+                If Not boSort Then WriteLogD(iCntGedO - (iBuff - iB), sLvl, aBuff(iB).ToString & " => Sort: " & sDate & IIf(sDate = sDat0, " ##", ""))
                 Exit Function
             End If
         End While
@@ -1019,7 +1019,7 @@ Public Class DelIndiFam
                             Dim sArr() As String = Base.ConvAL2SA(aBuff)
                             ' The version is inserted before the "  - " part of the window title,
                             ' or appended when the title has none.
-                            idx = ((Me.Text).IndexOf("  - "))
+                            idx = Me.Text.IndexOf("  - ")
                             If idx > -1 Then
                                 Base.HeaderAddInfoS(sArr, aBuff.Count, Base.InsDat(lMs(23), Me.Text.Insert(idx, " V " & PgmVers), "", "", ""), Base.InsDat(lMs(24), txtGedDatei.Text, "", "", "") & File.GetLastWriteTime(sGedFiNaO))
                             Else
@@ -1149,7 +1149,7 @@ Public Class DelIndiFam
                     idN += 1
                     If idN = 1 Then oFiLog.WriteLine(vbCrLf & lMs(29) & IIf(boDate(2), "    MARR", "") & vbCrLf & "-".PadRight(50, "-"c))
                     ' "<2P" marks families that were removed because too few members remained.
-                    oFiLog.WriteLine(idN.ToString.PadLeft(iWidth) & ": " & sDaF(0, idx) & IIf(boDate(2), "  " & sDaF(1, idx), "") & IIf((iDaF(1, idx) < 2), "   <2P", ""))
+                    oFiLog.WriteLine(idN.ToString.PadLeft(iWidth) & ": " & sDaF(0, idx) & IIf(boDate(2), "  " & sDaF(1, idx), "") & IIf(iDaF(1, idx) < 2, "   <2P", ""))
                 End If
             Next
             ' --- delete Families <2 persons
